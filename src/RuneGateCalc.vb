@@ -1,0 +1,418 @@
+Public Class RuneGateCalc
+    Public strData(), strHell() As String
+    Public MiX(65535), MiZ(65535), AiX(65535), AiZ(65535), MiHellX(65535), MiHellZ(65535), AiHellX(65535), AiHellZ(65535), CalcMiX(65535), CalcMiZ(65535), CalcAiX(65535), CalcAiZ(65535) As Integer
+
+    ''' <summary>
+    ''' Finds the nearest destinations to the entered X/Z for the chosen material and world and
+    ''' prints up to eight of them. Each one is picked by a full scan over all 65536 rune orders, so
+    ''' it never sorts.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim tmpMin1Pos, tmpMin2Pos, tmpMin3Pos, tmpMin4Pos, tmpMin5Pos, tmpMin6Pos, tmpMin7Pos, tmpMin8Pos As Long
+        If Not IsNumeric(TextBoxX.Text) Then
+            MsgBox("输入的坐标不是数字，计算将不会继续!")
+            Exit Sub
+        End If
+        If Not IsNumeric(TextBoxZ.Text) Then
+            MsgBox("输入的坐标不是数字，计算将不会继续!")
+            Exit Sub
+        End If
+        Dim DtTmStart As DateTime = Now
+        Button1.Enabled = False
+        ComboBoxBlock.Enabled = False
+        TextBoxX.Enabled = False
+        TextBoxZ.Enabled = False
+        RichTextBox1.Enabled = False
+
+        RichTextBox1.Clear()
+
+        Dim StrToData, StrToDataHell, strMe As String
+        ' longCalc holds squared distances. Comparing squares gives the same order as comparing
+        ' real distances and avoids a square root per entry.
+        Dim longCalc(65535), tmpMin1, tmpMin2, tmpMin3, tmpMin4, tmpMin5, tmpMin6, tmpMin7, tmpMin8 As Long
+
+        ' Conversion from the text boxes relies on the IsNumeric checks above.
+        Dim cmpX, cmpZ As Integer
+        cmpX = TextBoxX.Text
+        cmpZ = TextBoxZ.Text
+        ' SelectedIndex 1 uses the Ai arrays; any other value uses the Mi arrays. The same choice
+        ' is repeated at every print.
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            For i = 0 To 65535
+                ' For example, an entry 3 east and 4 south of the target stores 25, and it prints
+                ' later as distance 5.
+                longCalc(i) = (CalcAiX(i) - cmpX) ^ 2 + (CalcAiZ(i) - cmpZ) ^ 2
+            Next
+        Else
+            For i = 0 To 65535
+                longCalc(i) = (CalcMiX(i) - cmpX) ^ 2 + (CalcMiZ(i) - cmpZ) ^ 2
+            Next
+        End If
+
+        RichTextBox1.AppendText("距离目标点最近的坐标依次为：" + vbCrLf)
+
+        ' Seeds with index 0, whose position stays at its default of 0. The strict > keeps the
+        ' lowest index when distances tie.
+        tmpMin1 = longCalc(0)
+        For i = 1 To 65535
+            If tmpMin1 > longCalc(i) Then
+                tmpMin1 = longCalc(i)
+                tmpMin1Pos = i
+            End If
+        Next
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            StrToData = CalcAiX(tmpMin1Pos)
+            StrToDataHell = CalcAiZ(tmpMin1Pos)
+        Else
+            StrToData = CalcMiX(tmpMin1Pos)
+            StrToDataHell = CalcMiZ(tmpMin1Pos)
+        End If
+
+        ' The index is the rune order, shown as four hex digits. For example, 26 becomes "1A" and
+        ' is padded to "001A".
+        strMe = Hex(tmpMin1Pos)
+        If Len(strMe) < 4 Then
+            For i = 1 To 4 - Len(Hex(tmpMin1Pos))
+                strMe = "0" + strMe
+            Next
+        End If
+        ' Int truncates the square root, so a squared distance of 24 prints as 4.
+        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin1Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+
+        ' Shows SelectedIndex + 1 results by jumping to the search that leaves exactly that many
+        ' still to run. Index 0 jumps straight to the end, index 1 runs only the last search, and
+        ' index 7 falls through and runs all eight. The label names do not follow that order.
+        Select Case ComboBoxCount.SelectedIndex
+            Case 0
+                GoTo Label6
+            Case 1
+                GoTo Label5
+            Case 2
+                GoTo Label4
+            Case 3
+                GoTo Label3
+            Case 4
+                GoTo Label2
+            Case 5
+                GoTo Label1
+            Case 6
+                GoTo Label10
+        End Select
+
+        ' Every later search starts at index 1. Positions of searches that were jumped over keep
+        ' their default of 0, so excluding them never removes a real candidate.
+        tmpMin2 = longCalc(1)
+        For i = 1 To 65535
+            If tmpMin2 > longCalc(i) Then
+                ' An already-printed index is skipped only when it beats the running minimum. Any
+                ' larger entry is passed over by the > test anyway.
+                If i = tmpMin1Pos Then
+                    GoTo Label9
+                End If
+                tmpMin2 = longCalc(i)
+                tmpMin2Pos = i
+            End If
+Label9:
+        Next
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            StrToData = CalcAiX(tmpMin2Pos)
+            StrToDataHell = CalcAiZ(tmpMin2Pos)
+        Else
+            StrToData = CalcMiX(tmpMin2Pos)
+            StrToDataHell = CalcMiZ(tmpMin2Pos)
+        End If
+
+        strMe = Hex(tmpMin2Pos)
+        If Len(strMe) < 4 Then
+            For i = 1 To 4 - Len(Hex(tmpMin2Pos))
+                strMe = "0" + strMe
+            Next
+        End If
+        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin2Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+Label10:
+        tmpMin3 = longCalc(1)
+        For i = 1 To 65535
+            If tmpMin3 > longCalc(i) Then
+                If i = tmpMin1Pos Or i = tmpMin2Pos Then
+                    GoTo Label11
+                End If
+                tmpMin3 = longCalc(i)
+                tmpMin3Pos = i
+            End If
+Label11:
+        Next
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            StrToData = CalcAiX(tmpMin3Pos)
+            StrToDataHell = CalcAiZ(tmpMin3Pos)
+        Else
+            StrToData = CalcMiX(tmpMin3Pos)
+            StrToDataHell = CalcMiZ(tmpMin3Pos)
+        End If
+
+        strMe = Hex(tmpMin3Pos)
+        If Len(strMe) < 4 Then
+            For i = 1 To 4 - Len(Hex(tmpMin3Pos))
+                strMe = "0" + strMe
+            Next
+        End If
+        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin3Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+
+Label1:
+        tmpMin4 = longCalc(1)
+        For i = 1 To 65535
+            If tmpMin4 > longCalc(i) Then
+                If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Then
+                    GoTo Label12
+                End If
+                tmpMin4 = longCalc(i)
+                tmpMin4Pos = i
+            End If
+Label12:
+        Next
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            StrToData = CalcAiX(tmpMin4Pos)
+            StrToDataHell = CalcAiZ(tmpMin4Pos)
+        Else
+            StrToData = CalcMiX(tmpMin4Pos)
+            StrToDataHell = CalcMiZ(tmpMin4Pos)
+        End If
+
+        strMe = Hex(tmpMin4Pos)
+        If Len(strMe) < 4 Then
+            For i = 1 To 4 - Len(Hex(tmpMin4Pos))
+                strMe = "0" + strMe
+            Next
+        End If
+        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin4Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+Label2:
+        tmpMin5 = longCalc(1)
+        For i = 1 To 65535
+            If tmpMin5 > longCalc(i) Then
+                If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Then
+                    GoTo Label13
+                End If
+                tmpMin5 = longCalc(i)
+                tmpMin5Pos = i
+            End If
+Label13:
+        Next
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            StrToData = CalcAiX(tmpMin5Pos)
+            StrToDataHell = CalcAiZ(tmpMin5Pos)
+        Else
+            StrToData = CalcMiX(tmpMin5Pos)
+            StrToDataHell = CalcMiZ(tmpMin5Pos)
+        End If
+
+        strMe = Hex(tmpMin5Pos)
+        If Len(strMe) < 4 Then
+            For i = 1 To 4 - Len(Hex(tmpMin5Pos))
+                strMe = "0" + strMe
+            Next
+        End If
+        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin5Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+
+Label3:
+        tmpMin6 = longCalc(1)
+        For i = 1 To 65535
+            If tmpMin6 > longCalc(i) Then
+                If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Then
+                    GoTo Label14
+                End If
+                tmpMin6 = longCalc(i)
+                tmpMin6Pos = i
+            End If
+Label14:
+        Next
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            StrToData = CalcAiX(tmpMin6Pos)
+            StrToDataHell = CalcAiZ(tmpMin6Pos)
+        Else
+            StrToData = CalcMiX(tmpMin6Pos)
+            StrToDataHell = CalcMiZ(tmpMin6Pos)
+        End If
+
+        strMe = Hex(tmpMin6Pos)
+        If Len(strMe) < 4 Then
+            For i = 1 To 4 - Len(Hex(tmpMin6Pos))
+                strMe = "0" + strMe
+            Next
+        End If
+        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin6Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+Label4:
+        tmpMin7 = longCalc(1)
+        For i = 1 To 65535
+            If tmpMin7 > longCalc(i) Then
+                If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Or i = tmpMin6Pos Then
+                    GoTo Label15
+                End If
+                tmpMin7 = longCalc(i)
+                tmpMin7Pos = i
+            End If
+Label15:
+        Next
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            StrToData = CalcAiX(tmpMin7Pos)
+            StrToDataHell = CalcAiZ(tmpMin7Pos)
+        Else
+            StrToData = CalcMiX(tmpMin7Pos)
+            StrToDataHell = CalcMiZ(tmpMin7Pos)
+        End If
+
+        strMe = Hex(tmpMin7Pos)
+        If Len(strMe) < 4 Then
+            For i = 1 To 4 - Len(Hex(tmpMin7Pos))
+                strMe = "0" + strMe
+            Next
+        End If
+        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin7Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+Label5:
+        tmpMin8 = longCalc(1)
+        For i = 1 To 65535
+            If tmpMin8 > longCalc(i) Then
+                If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Or i = tmpMin6Pos Or i = tmpMin7Pos Then
+                    GoTo Label99
+                End If
+                tmpMin8 = longCalc(i)
+                tmpMin8Pos = i
+            End If
+Label99:
+        Next
+        If ComboBoxBlock.SelectedIndex = 1 Then
+            StrToData = CalcAiX(tmpMin8Pos)
+            StrToDataHell = CalcAiZ(tmpMin8Pos)
+
+        Else
+            StrToData = CalcMiX(tmpMin8Pos)
+            StrToDataHell = CalcMiZ(tmpMin8Pos)
+        End If
+
+        strMe = Hex(tmpMin8Pos)
+        If Len(strMe) < 4 Then
+            For i = 1 To 4 - Len(Hex(tmpMin8Pos))
+                strMe = "0" + strMe
+            Next
+        End If
+        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin8Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+
+
+' Every path ends here, so the controls disabled above are always re-enabled.
+Label6:
+        Button1.Enabled = True
+        ComboBoxBlock.Enabled = True
+        TextBoxX.Enabled = True
+        TextBoxZ.Enabled = True
+        RichTextBox1.Enabled = True
+        Dim DtTmEnd As DateTime = Now
+        Dim SpTm As TimeSpan = DtTmEnd - DtTmStart
+        Dim strTime, strHH, strMM, strSS, strMS As String
+
+        ' Relies on the default TimeSpan layout hh:mm:ss.fffffff. Characters 10-13 are
+        ' ten-thousandths of a second, so "00:00:01.2345678" reports 1秒234.5毫秒.
+        strTime = SpTm.ToString()
+        strHH = Mid(strTime, 1, 2)
+        strMM = Mid(strTime, 4, 2)
+        strSS = Mid(strTime, 7, 2)
+        strMS = Mid(strTime, 10, 4)
+        If strHH = "00" Then
+            strHH = ""
+        Else
+            strHH = strHH + "时"
+        End If
+        If strMM = "00" Then
+            strMM = ""
+        Else
+            strMM = strMM + "分"
+        End If
+        If strSS = "00" Then
+            strSS = ""
+        Else
+            strSS = strSS + "秒"
+        End If
+        strMS = (CInt(strMS) / 10) & "毫秒"
+        Labelshow.Text = "本次计算耗时:" + strHH + strMM + strSS + strMS
+    End Sub
+
+    ''' <summary>
+    ''' Each data file must have at least 65536 lines with at least four comma-separated integers:
+    ''' Ai X, Ai Z, Mi X, Mi Z. Otherwise loading throws.
+    ''' </summary>
+    Private Sub zlib_Test_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+
+        Timer1.Enabled = True
+        ComboBoxBlock.SelectedIndex = 0
+        ' This raises ComboBoxWorld_SelectedIndexChanged before the files are read, so it copies
+        ' empty arrays. The first load loop fills the Calc arrays itself for that reason.
+        ComboBoxWorld.SelectedIndex = 0
+        ComboBoxCount.SelectedIndex = 5
+        strData = IO.File.ReadAllLines(Application.StartupPath + "/runeback.data")
+        strHell = IO.File.ReadAllLines(Application.StartupPath + "/runebackhell.data")
+        Dim strCalc(3), strCalcHell(3) As String
+        For i = 0 To 65535
+            strCalc = strData(i).Split(","c)
+            AiX(i) = strCalc(0)
+            AiZ(i) = strCalc(1)
+            MiX(i) = strCalc(2)
+            MiZ(i) = strCalc(3)
+
+            CalcMiX(i) = MiX(i)
+            CalcMiZ(i) = MiZ(i)
+            CalcAiX(i) = AiX(i)
+            CalcAiZ(i) = AiZ(i)
+            ' Lets the form repaint during the long load loop.
+            Application.DoEvents()
+        Next
+        For i = 0 To 65535
+            strCalcHell = strHell(i).Split(","c)
+            AiHellX(i) = strCalcHell(0)
+            AiHellZ(i) = strCalcHell(1)
+            MiHellX(i) = strCalcHell(2)
+            MiHellZ(i) = strCalcHell(3)
+            Application.DoEvents()
+        Next
+    End Sub
+
+    Private Sub LabelSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelSite.Click
+        System.Diagnostics.Process.Start("http://calcsite.example")
+    End Sub
+
+
+    ''' <summary>
+    ''' One-shot: fires once, 500 ms after load, and then turns itself off.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        Button1.Enabled = True
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim aaa As String = -5000
+        Dim bbb As Integer
+        bbb = aaa
+    End Sub
+
+    ''' <summary>
+    ''' Copies the chosen world's table into the Calc arrays that Button1_Click searches. Index 0 is
+    ''' the first world and any other index is the second.
+    ''' </summary>
+    Private Sub ComboBoxWorld_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxWorld.SelectedIndexChanged
+        If ComboBoxWorld.SelectedIndex = 0 Then
+            For i = 0 To 65535
+                CalcMiX(i) = MiX(i)
+                CalcMiZ(i) = MiZ(i)
+                CalcAiX(i) = AiX(i)
+                CalcAiZ(i) = AiZ(i)
+            Next
+        Else
+            For i = 0 To 65535
+                CalcMiX(i) = MiHellX(i)
+                CalcMiZ(i) = MiHellZ(i)
+                CalcAiX(i) = AiHellX(i)
+                CalcAiZ(i) = AiHellZ(i)
+            Next
+        End If
+    End Sub
+
+
+End Class
