@@ -99,9 +99,10 @@ Public Class RuneGateCalc
                 GoTo Label10
         End Select
 
-        ' Every later search starts at index 1. Positions of searches that were jumped over keep
-        ' their default of 0, so excluding them never removes a real candidate.
-        tmpMin2 = longCalc(1)
+        ' Every later search starts at index 1, from a running minimum that every entry beats, so
+        ' it always takes the nearest index from 1 up not yet printed. Positions of searches that were
+        ' jumped over keep their default of 0, so excluding them never removes a real candidate.
+        tmpMin2 = Long.MaxValue
         For i = 1 To 65535
             If tmpMin2 > longCalc(i) Then
                 ' An already-printed index is skipped only when it beats the running minimum. Any
@@ -130,7 +131,7 @@ Label9:
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin2Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 Label10:
-        tmpMin3 = longCalc(1)
+        tmpMin3 = Long.MaxValue
         For i = 1 To 65535
             If tmpMin3 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Then
@@ -158,7 +159,7 @@ Label11:
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin3Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 
 Label1:
-        tmpMin4 = longCalc(1)
+        tmpMin4 = Long.MaxValue
         For i = 1 To 65535
             If tmpMin4 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Then
@@ -185,7 +186,7 @@ Label12:
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin4Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 Label2:
-        tmpMin5 = longCalc(1)
+        tmpMin5 = Long.MaxValue
         For i = 1 To 65535
             If tmpMin5 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Then
@@ -213,7 +214,7 @@ Label13:
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin5Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 
 Label3:
-        tmpMin6 = longCalc(1)
+        tmpMin6 = Long.MaxValue
         For i = 1 To 65535
             If tmpMin6 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Then
@@ -240,7 +241,7 @@ Label14:
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin6Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 Label4:
-        tmpMin7 = longCalc(1)
+        tmpMin7 = Long.MaxValue
         For i = 1 To 65535
             If tmpMin7 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Or i = tmpMin6Pos Then
@@ -267,7 +268,7 @@ Label15:
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin7Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 Label5:
-        tmpMin8 = longCalc(1)
+        tmpMin8 = Long.MaxValue
         For i = 1 To 65535
             If tmpMin8 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Or i = tmpMin6Pos Or i = tmpMin7Pos Then
