@@ -100,8 +100,9 @@ Public Class RuneGateCalc
         End Select
 
         ' Every later search starts at index 1, from a running minimum that every entry beats, so
-        ' it always takes the nearest index from 1 up not yet printed. Positions of searches that were
-        ' jumped over keep their default of 0, so excluding them never removes a real candidate.
+        ' it always takes the nearest index from 1 up that is not yet printed. Positions of searches
+        ' that were jumped over keep their default of 0, so excluding them never removes a real
+        ' candidate.
         tmpMin2 = Long.MaxValue
         For i = 1 To 65535
             If tmpMin2 > longCalc(i) Then
