@@ -9,6 +9,7 @@ Public Class RuneGateCalc
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim tmpMin1Pos, tmpMin2Pos, tmpMin3Pos, tmpMin4Pos, tmpMin5Pos, tmpMin6Pos, tmpMin7Pos, tmpMin8Pos As Long
+        tmpMin2Pos = -1 : tmpMin3Pos = -1 : tmpMin4Pos = -1 : tmpMin5Pos = -1 : tmpMin6Pos = -1 : tmpMin7Pos = -1
         If Not IsNumeric(TextBoxX.Text) Then
             MsgBox("输入的坐标不是数字，计算将不会继续!")
             Exit Sub
@@ -99,12 +100,11 @@ Public Class RuneGateCalc
                 GoTo Label10
         End Select
 
-        ' Every later search starts at index 1, from a running minimum that every entry beats, so
-        ' it always takes the nearest index from 1 up that is not yet printed. Positions of searches
-        ' that were jumped over keep their default of 0, so excluding them never removes a real
-        ' candidate.
+        ' Every later search scans from index 0, from a running minimum that every entry beats, so
+        ' it always takes the nearest index that is not yet printed. Positions of searches that were
+        ' jumped over stay at -1, so excluding them never removes a real candidate.
         tmpMin2 = Long.MaxValue
-        For i = 1 To 65535
+        For i = 0 To 65535
             If tmpMin2 > longCalc(i) Then
                 ' An already-printed index is skipped only when it beats the running minimum. Any
                 ' larger entry is passed over by the > test anyway.
@@ -133,7 +133,7 @@ Label9:
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin2Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 Label10:
         tmpMin3 = Long.MaxValue
-        For i = 1 To 65535
+        For i = 0 To 65535
             If tmpMin3 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Then
                     GoTo Label11
@@ -161,7 +161,7 @@ Label11:
 
 Label1:
         tmpMin4 = Long.MaxValue
-        For i = 1 To 65535
+        For i = 0 To 65535
             If tmpMin4 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Then
                     GoTo Label12
@@ -188,7 +188,7 @@ Label12:
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin4Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 Label2:
         tmpMin5 = Long.MaxValue
-        For i = 1 To 65535
+        For i = 0 To 65535
             If tmpMin5 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Then
                     GoTo Label13
@@ -216,7 +216,7 @@ Label13:
 
 Label3:
         tmpMin6 = Long.MaxValue
-        For i = 1 To 65535
+        For i = 0 To 65535
             If tmpMin6 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Then
                     GoTo Label14
@@ -243,7 +243,7 @@ Label14:
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin6Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 Label4:
         tmpMin7 = Long.MaxValue
-        For i = 1 To 65535
+        For i = 0 To 65535
             If tmpMin7 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Or i = tmpMin6Pos Then
                     GoTo Label15
@@ -270,7 +270,7 @@ Label15:
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin7Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 Label5:
         tmpMin8 = Long.MaxValue
-        For i = 1 To 65535
+        For i = 0 To 65535
             If tmpMin8 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Or i = tmpMin6Pos Or i = tmpMin7Pos Then
                     GoTo Label99
@@ -309,9 +309,9 @@ Label6:
         Dim SpTm As TimeSpan = DtTmEnd - DtTmStart
         Dim strTime, strHH, strMM, strSS, strMS As String
 
-        ' Relies on the default TimeSpan layout hh:mm:ss.fffffff. Characters 10-13 are
+        ' Always laid out as hh:mm:ss.fffffff, even when the fraction is zero. Characters 10-13 are
         ' ten-thousandths of a second, so "00:00:01.2345678" reports 1秒234.5毫秒.
-        strTime = SpTm.ToString()
+        strTime = SpTm.ToString("hh\:mm\:ss\.fffffff")
         strHH = Mid(strTime, 1, 2)
         strMM = Mid(strTime, 4, 2)
         strSS = Mid(strTime, 7, 2)

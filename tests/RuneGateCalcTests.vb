@@ -106,15 +106,17 @@ Public Class RuneGateCalcTests
     End Sub
 
     <Fact>
-    Public Sub LaterLinesAreTheNextNearestWhen0001IsAmongThem()
+    Public Sub LaterLinesAreTheNextNearestWhen0000Or0001IsAmongThem()
         Using form = Start()
-            ' On 0001 it is the nearest; 25 east of it the table's grid (40 apart) puts its east
-            ' neighbour nearer, so 0001 is the next nearest.
-            For Each dx In {0, 25}
-                Dim x = form.MiX(1) + dx, z = form.MiZ(1)
-                Dim expected = Nearest(form.CalcMiX, form.CalcMiZ, x, z, 6)
-                Assert.Equal(1, expected(dx \ 25))
-                Assert.Equal(expected, Orders(Calculate(form, x, z, 0, 5)))
+            ' On an order it is the nearest; 25 east of it the table's grid (40 apart) puts its east
+            ' neighbour nearer, so the order is the next nearest.
+            For Each order In {0, 1}
+                For Each dx In {0, 25}
+                    Dim x = form.MiX(order) + dx, z = form.MiZ(order)
+                    Dim expected = Nearest(form.CalcMiX, form.CalcMiZ, x, z, 6)
+                    Assert.Equal(order, expected(dx \ 25))
+                    Assert.Equal(expected, Orders(Calculate(form, x, z, 0, 5)))
+                Next
             Next
         End Using
     End Sub
