@@ -339,7 +339,7 @@ Label6:
     ''' Each data file must have at least 65536 lines with at least four comma-separated integers:
     ''' Ai X, Ai Z, Mi X, Mi Z. Otherwise loading throws.
     ''' </summary>
-    Private Sub zlib_Test_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub RuneGateCalc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         Timer1.Enabled = True
