@@ -82,22 +82,22 @@ Public Class RuneGateCalc
 
         ' Shows SelectedIndex + 1 results by jumping to the search that leaves exactly that many
         ' still to run. Index 0 jumps straight to the end, index 1 runs only the last search, and
-        ' index 7 falls through and runs all eight. The label names do not follow that order.
+        ' index 7 falls through and runs all eight.
         Select Case ComboBoxCount.SelectedIndex
             Case 0
-                GoTo Label6
+                GoTo Finish
             Case 1
-                GoTo Label5
+                GoTo Search8
             Case 2
-                GoTo Label4
+                GoTo Search7
             Case 3
-                GoTo Label3
+                GoTo Search6
             Case 4
-                GoTo Label2
+                GoTo Search5
             Case 5
-                GoTo Label1
+                GoTo Search4
             Case 6
-                GoTo Label10
+                GoTo Search3
         End Select
 
         ' Every later search scans from index 0, from a running minimum that every entry beats, so
@@ -109,12 +109,12 @@ Public Class RuneGateCalc
                 ' An already-printed index is skipped only when it beats the running minimum. Any
                 ' larger entry is passed over by the > test anyway.
                 If i = tmpMin1Pos Then
-                    GoTo Label9
+                    GoTo Skip2
                 End If
                 tmpMin2 = longCalc(i)
                 tmpMin2Pos = i
             End If
-Label9:
+Skip2:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
             StrToData = CalcAiX(tmpMin2Pos)
@@ -131,17 +131,17 @@ Label9:
             Next
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin2Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
-Label10:
+Search3:
         tmpMin3 = Long.MaxValue
         For i = 0 To 65535
             If tmpMin3 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Then
-                    GoTo Label11
+                    GoTo Skip3
                 End If
                 tmpMin3 = longCalc(i)
                 tmpMin3Pos = i
             End If
-Label11:
+Skip3:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
             StrToData = CalcAiX(tmpMin3Pos)
@@ -159,17 +159,17 @@ Label11:
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin3Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 
-Label1:
+Search4:
         tmpMin4 = Long.MaxValue
         For i = 0 To 65535
             If tmpMin4 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Then
-                    GoTo Label12
+                    GoTo Skip4
                 End If
                 tmpMin4 = longCalc(i)
                 tmpMin4Pos = i
             End If
-Label12:
+Skip4:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
             StrToData = CalcAiX(tmpMin4Pos)
@@ -186,17 +186,17 @@ Label12:
             Next
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin4Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
-Label2:
+Search5:
         tmpMin5 = Long.MaxValue
         For i = 0 To 65535
             If tmpMin5 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Then
-                    GoTo Label13
+                    GoTo Skip5
                 End If
                 tmpMin5 = longCalc(i)
                 tmpMin5Pos = i
             End If
-Label13:
+Skip5:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
             StrToData = CalcAiX(tmpMin5Pos)
@@ -214,17 +214,17 @@ Label13:
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin5Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
 
-Label3:
+Search6:
         tmpMin6 = Long.MaxValue
         For i = 0 To 65535
             If tmpMin6 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Then
-                    GoTo Label14
+                    GoTo Skip6
                 End If
                 tmpMin6 = longCalc(i)
                 tmpMin6Pos = i
             End If
-Label14:
+Skip6:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
             StrToData = CalcAiX(tmpMin6Pos)
@@ -241,17 +241,17 @@ Label14:
             Next
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin6Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
-Label4:
+Search7:
         tmpMin7 = Long.MaxValue
         For i = 0 To 65535
             If tmpMin7 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Or i = tmpMin6Pos Then
-                    GoTo Label15
+                    GoTo Skip7
                 End If
                 tmpMin7 = longCalc(i)
                 tmpMin7Pos = i
             End If
-Label15:
+Skip7:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
             StrToData = CalcAiX(tmpMin7Pos)
@@ -268,17 +268,17 @@ Label15:
             Next
         End If
         RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin7Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
-Label5:
+Search8:
         tmpMin8 = Long.MaxValue
         For i = 0 To 65535
             If tmpMin8 > longCalc(i) Then
                 If i = tmpMin1Pos Or i = tmpMin2Pos Or i = tmpMin3Pos Or i = tmpMin4Pos Or i = tmpMin5Pos Or i = tmpMin6Pos Or i = tmpMin7Pos Then
-                    GoTo Label99
+                    GoTo Skip8
                 End If
                 tmpMin8 = longCalc(i)
                 tmpMin8Pos = i
             End If
-Label99:
+Skip8:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
             StrToData = CalcAiX(tmpMin8Pos)
@@ -299,7 +299,7 @@ Label99:
 
 
 ' Every path ends here, so the controls disabled above are always re-enabled.
-Label6:
+Finish:
         Button1.Enabled = True
         ComboBoxBlock.Enabled = True
         TextBoxX.Enabled = True
