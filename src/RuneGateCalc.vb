@@ -27,7 +27,7 @@ Public Class RuneGateCalc
 
         RichTextBox1.Clear()
 
-        Dim StrToData, StrToDataHell, strMe As String
+        Dim strX, strZ, strOrder As String
         ' longCalc holds squared distances. Comparing squares gives the same order as comparing
         ' real distances and avoids a square root per entry.
         Dim longCalc(65535), tmpMin1, tmpMin2, tmpMin3, tmpMin4, tmpMin5, tmpMin6, tmpMin7, tmpMin8 As Long
@@ -62,23 +62,23 @@ Public Class RuneGateCalc
             End If
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
-            StrToData = CalcAiX(tmpMin1Pos)
-            StrToDataHell = CalcAiZ(tmpMin1Pos)
+            strX = CalcAiX(tmpMin1Pos)
+            strZ = CalcAiZ(tmpMin1Pos)
         Else
-            StrToData = CalcMiX(tmpMin1Pos)
-            StrToDataHell = CalcMiZ(tmpMin1Pos)
+            strX = CalcMiX(tmpMin1Pos)
+            strZ = CalcMiZ(tmpMin1Pos)
         End If
 
         ' The index is the rune order, shown as four hex digits. For example, 26 becomes "1A" and
         ' is padded to "001A".
-        strMe = Hex(tmpMin1Pos)
-        If Len(strMe) < 4 Then
+        strOrder = Hex(tmpMin1Pos)
+        If Len(strOrder) < 4 Then
             For i = 1 To 4 - Len(Hex(tmpMin1Pos))
-                strMe = "0" + strMe
+                strOrder = "0" + strOrder
             Next
         End If
         ' Int truncates the square root, so a squared distance of 24 prints as 4.
-        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin1Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+        RichTextBox1.AppendText("(" & strX & "," & strZ & ") 距离" & Int(longCalc(tmpMin1Pos) ^ 0.5) & "摆法：" & strOrder & vbCrLf)
 
         ' Shows SelectedIndex + 1 results by jumping to the search that leaves exactly that many
         ' still to run. Index 0 jumps straight to the end, index 1 runs only the last search, and
@@ -117,20 +117,20 @@ Public Class RuneGateCalc
 Skip2:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
-            StrToData = CalcAiX(tmpMin2Pos)
-            StrToDataHell = CalcAiZ(tmpMin2Pos)
+            strX = CalcAiX(tmpMin2Pos)
+            strZ = CalcAiZ(tmpMin2Pos)
         Else
-            StrToData = CalcMiX(tmpMin2Pos)
-            StrToDataHell = CalcMiZ(tmpMin2Pos)
+            strX = CalcMiX(tmpMin2Pos)
+            strZ = CalcMiZ(tmpMin2Pos)
         End If
 
-        strMe = Hex(tmpMin2Pos)
-        If Len(strMe) < 4 Then
+        strOrder = Hex(tmpMin2Pos)
+        If Len(strOrder) < 4 Then
             For i = 1 To 4 - Len(Hex(tmpMin2Pos))
-                strMe = "0" + strMe
+                strOrder = "0" + strOrder
             Next
         End If
-        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin2Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+        RichTextBox1.AppendText("(" & strX & "," & strZ & ") 距离" & Int(longCalc(tmpMin2Pos) ^ 0.5) & "摆法：" & strOrder & vbCrLf)
 Search3:
         tmpMin3 = Long.MaxValue
         For i = 0 To 65535
@@ -144,20 +144,20 @@ Search3:
 Skip3:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
-            StrToData = CalcAiX(tmpMin3Pos)
-            StrToDataHell = CalcAiZ(tmpMin3Pos)
+            strX = CalcAiX(tmpMin3Pos)
+            strZ = CalcAiZ(tmpMin3Pos)
         Else
-            StrToData = CalcMiX(tmpMin3Pos)
-            StrToDataHell = CalcMiZ(tmpMin3Pos)
+            strX = CalcMiX(tmpMin3Pos)
+            strZ = CalcMiZ(tmpMin3Pos)
         End If
 
-        strMe = Hex(tmpMin3Pos)
-        If Len(strMe) < 4 Then
+        strOrder = Hex(tmpMin3Pos)
+        If Len(strOrder) < 4 Then
             For i = 1 To 4 - Len(Hex(tmpMin3Pos))
-                strMe = "0" + strMe
+                strOrder = "0" + strOrder
             Next
         End If
-        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin3Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+        RichTextBox1.AppendText("(" & strX & "," & strZ & ") 距离" & Int(longCalc(tmpMin3Pos) ^ 0.5) & "摆法：" & strOrder & vbCrLf)
 
 Search4:
         tmpMin4 = Long.MaxValue
@@ -172,20 +172,20 @@ Search4:
 Skip4:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
-            StrToData = CalcAiX(tmpMin4Pos)
-            StrToDataHell = CalcAiZ(tmpMin4Pos)
+            strX = CalcAiX(tmpMin4Pos)
+            strZ = CalcAiZ(tmpMin4Pos)
         Else
-            StrToData = CalcMiX(tmpMin4Pos)
-            StrToDataHell = CalcMiZ(tmpMin4Pos)
+            strX = CalcMiX(tmpMin4Pos)
+            strZ = CalcMiZ(tmpMin4Pos)
         End If
 
-        strMe = Hex(tmpMin4Pos)
-        If Len(strMe) < 4 Then
+        strOrder = Hex(tmpMin4Pos)
+        If Len(strOrder) < 4 Then
             For i = 1 To 4 - Len(Hex(tmpMin4Pos))
-                strMe = "0" + strMe
+                strOrder = "0" + strOrder
             Next
         End If
-        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin4Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+        RichTextBox1.AppendText("(" & strX & "," & strZ & ") 距离" & Int(longCalc(tmpMin4Pos) ^ 0.5) & "摆法：" & strOrder & vbCrLf)
 Search5:
         tmpMin5 = Long.MaxValue
         For i = 0 To 65535
@@ -199,20 +199,20 @@ Search5:
 Skip5:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
-            StrToData = CalcAiX(tmpMin5Pos)
-            StrToDataHell = CalcAiZ(tmpMin5Pos)
+            strX = CalcAiX(tmpMin5Pos)
+            strZ = CalcAiZ(tmpMin5Pos)
         Else
-            StrToData = CalcMiX(tmpMin5Pos)
-            StrToDataHell = CalcMiZ(tmpMin5Pos)
+            strX = CalcMiX(tmpMin5Pos)
+            strZ = CalcMiZ(tmpMin5Pos)
         End If
 
-        strMe = Hex(tmpMin5Pos)
-        If Len(strMe) < 4 Then
+        strOrder = Hex(tmpMin5Pos)
+        If Len(strOrder) < 4 Then
             For i = 1 To 4 - Len(Hex(tmpMin5Pos))
-                strMe = "0" + strMe
+                strOrder = "0" + strOrder
             Next
         End If
-        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin5Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+        RichTextBox1.AppendText("(" & strX & "," & strZ & ") 距离" & Int(longCalc(tmpMin5Pos) ^ 0.5) & "摆法：" & strOrder & vbCrLf)
 
 Search6:
         tmpMin6 = Long.MaxValue
@@ -227,20 +227,20 @@ Search6:
 Skip6:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
-            StrToData = CalcAiX(tmpMin6Pos)
-            StrToDataHell = CalcAiZ(tmpMin6Pos)
+            strX = CalcAiX(tmpMin6Pos)
+            strZ = CalcAiZ(tmpMin6Pos)
         Else
-            StrToData = CalcMiX(tmpMin6Pos)
-            StrToDataHell = CalcMiZ(tmpMin6Pos)
+            strX = CalcMiX(tmpMin6Pos)
+            strZ = CalcMiZ(tmpMin6Pos)
         End If
 
-        strMe = Hex(tmpMin6Pos)
-        If Len(strMe) < 4 Then
+        strOrder = Hex(tmpMin6Pos)
+        If Len(strOrder) < 4 Then
             For i = 1 To 4 - Len(Hex(tmpMin6Pos))
-                strMe = "0" + strMe
+                strOrder = "0" + strOrder
             Next
         End If
-        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin6Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+        RichTextBox1.AppendText("(" & strX & "," & strZ & ") 距离" & Int(longCalc(tmpMin6Pos) ^ 0.5) & "摆法：" & strOrder & vbCrLf)
 Search7:
         tmpMin7 = Long.MaxValue
         For i = 0 To 65535
@@ -254,20 +254,20 @@ Search7:
 Skip7:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
-            StrToData = CalcAiX(tmpMin7Pos)
-            StrToDataHell = CalcAiZ(tmpMin7Pos)
+            strX = CalcAiX(tmpMin7Pos)
+            strZ = CalcAiZ(tmpMin7Pos)
         Else
-            StrToData = CalcMiX(tmpMin7Pos)
-            StrToDataHell = CalcMiZ(tmpMin7Pos)
+            strX = CalcMiX(tmpMin7Pos)
+            strZ = CalcMiZ(tmpMin7Pos)
         End If
 
-        strMe = Hex(tmpMin7Pos)
-        If Len(strMe) < 4 Then
+        strOrder = Hex(tmpMin7Pos)
+        If Len(strOrder) < 4 Then
             For i = 1 To 4 - Len(Hex(tmpMin7Pos))
-                strMe = "0" + strMe
+                strOrder = "0" + strOrder
             Next
         End If
-        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin7Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+        RichTextBox1.AppendText("(" & strX & "," & strZ & ") 距离" & Int(longCalc(tmpMin7Pos) ^ 0.5) & "摆法：" & strOrder & vbCrLf)
 Search8:
         tmpMin8 = Long.MaxValue
         For i = 0 To 65535
@@ -281,21 +281,21 @@ Search8:
 Skip8:
         Next
         If ComboBoxBlock.SelectedIndex = 1 Then
-            StrToData = CalcAiX(tmpMin8Pos)
-            StrToDataHell = CalcAiZ(tmpMin8Pos)
+            strX = CalcAiX(tmpMin8Pos)
+            strZ = CalcAiZ(tmpMin8Pos)
 
         Else
-            StrToData = CalcMiX(tmpMin8Pos)
-            StrToDataHell = CalcMiZ(tmpMin8Pos)
+            strX = CalcMiX(tmpMin8Pos)
+            strZ = CalcMiZ(tmpMin8Pos)
         End If
 
-        strMe = Hex(tmpMin8Pos)
-        If Len(strMe) < 4 Then
+        strOrder = Hex(tmpMin8Pos)
+        If Len(strOrder) < 4 Then
             For i = 1 To 4 - Len(Hex(tmpMin8Pos))
-                strMe = "0" + strMe
+                strOrder = "0" + strOrder
             Next
         End If
-        RichTextBox1.AppendText("(" & StrToData & "," & StrToDataHell & ") 距离" & Int(longCalc(tmpMin8Pos) ^ 0.5) & "摆法：" & strMe & vbCrLf)
+        RichTextBox1.AppendText("(" & strX & "," & strZ & ") 距离" & Int(longCalc(tmpMin8Pos) ^ 0.5) & "摆法：" & strOrder & vbCrLf)
 
 
 ' Every path ends here, so the controls disabled above are always re-enabled.
