@@ -389,9 +389,9 @@ Finish:
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim aaa As String = -5000
-        Dim bbb As Integer
-        bbb = aaa
+        Dim strNumber As String = -5000
+        Dim intNumber As Integer
+        intNumber = strNumber
     End Sub
 
     ''' <summary>
